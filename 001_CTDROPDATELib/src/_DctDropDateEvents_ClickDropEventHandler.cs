@@ -1,0 +1,10 @@
+/*
+ * Handler signature for the parameterless ClickDrop event, kept from COM by ComVisible(false).
+ */
+using System.Runtime.InteropServices;
+
+namespace CTDROPDATELib
+{
+	[ComVisible(false)]
+	public delegate void _DctDropDateEvents_ClickDropEventHandler();
+}
