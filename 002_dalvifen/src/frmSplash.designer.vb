@@ -21,6 +21,7 @@ Partial Class frmSplash
 	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		Me.components = New System.ComponentModel.Container
 		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmSplash))
 		Me.pAppOwner_3 = New System.Windows.Forms.PictureBox
 		Me.pAppOwner_1 = New System.Windows.Forms.PictureBox
@@ -37,6 +38,20 @@ Partial Class frmSplash
 		Me.pAppOwner_12 = New System.Windows.Forms.PictureBox
 		Me.pAppOwner_13 = New System.Windows.Forms.PictureBox
 		Me.pAppOwner_18 = New System.Windows.Forms.PictureBox
+		Me.lblParent = New System.Windows.Forms.Label
+		Me.lblUser = New System.Windows.Forms.Label
+		Me.lblParentDisplay = New System.Windows.Forms.Label
+		Me.lblVersion = New System.Windows.Forms.Label
+		Me.lblVersionDisplay = New System.Windows.Forms.Label
+		Me.lblLoginId = New System.Windows.Forms.Label
+		Me.lblLoginIdDisplay = New System.Windows.Forms.Label
+		Me.lblConnectionServer = New System.Windows.Forms.Label
+		Me.lblConnectionServerDisplay = New System.Windows.Forms.Label
+		Me.pctSplash = New System.Windows.Forms.PictureBox
+		Me.lblHost = New System.Windows.Forms.Label
+		Me.lblClientOnline = New System.Windows.Forms.Label
+		Me.lblStatus = New System.Windows.Forms.Label
+		Me.tmrTimerCall = New System.Windows.Forms.Timer(Me.components)
 		CType(Me.pAppOwner_3, System.ComponentModel.ISupportInitialize).BeginInit()
 		CType(Me.pAppOwner_1, System.ComponentModel.ISupportInitialize).BeginInit()
 		Me.Box.SuspendLayout()
@@ -270,12 +285,149 @@ Partial Class frmSplash
 		Me.pAppOwner_18.TabStop = False
 		Me.pAppOwner_18.Visible = False
 		'
+		'lblParent
+		'
+		Me.lblParent.BackColor = System.Drawing.Color.Transparent
+		Me.lblParent.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblParent.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblParent.Location = New System.Drawing.Point(325, 86)
+		Me.lblParent.Name = "lblParent"
+		Me.lblParent.Size = New System.Drawing.Size(176, 16)
+		Me.lblParent.TabIndex = 3
+		Me.lblParent.Text = "Affiliate :"
+		'
+		'lblUser
+		'
+		Me.lblUser.BackColor = System.Drawing.Color.Transparent
+		Me.lblUser.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblUser.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblUser.Location = New System.Drawing.Point(325, 293)
+		Me.lblUser.Name = "lblUser"
+		Me.lblUser.Size = New System.Drawing.Size(464, 16)
+		Me.lblUser.TabIndex = 5
+		Me.lblUser.Text = "Until you see the toolbar at the top of your screen - please be patient."
+		'
+		'lblParentDisplay
+		'
+		Me.lblParentDisplay.BackColor = System.Drawing.Color.Transparent
+		Me.lblParentDisplay.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblParentDisplay.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblParentDisplay.Location = New System.Drawing.Point(509, 86)
+		Me.lblParentDisplay.Name = "lblParentDisplay"
+		Me.lblParentDisplay.Size = New System.Drawing.Size(195, 16)
+		Me.lblParentDisplay.TabIndex = 4
+		'
+		'lblVersion
+		'
+		Me.lblVersion.BackColor = System.Drawing.Color.Transparent
+		Me.lblVersion.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblVersion.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblVersion.Location = New System.Drawing.Point(325, 106)
+		Me.lblVersion.Name = "lblVersion"
+		Me.lblVersion.Size = New System.Drawing.Size(176, 16)
+		Me.lblVersion.TabIndex = 8
+		Me.lblVersion.Text = "Version No :"
+		'
+		'lblVersionDisplay
+		'
+		Me.lblVersionDisplay.BackColor = System.Drawing.Color.Transparent
+		Me.lblVersionDisplay.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblVersionDisplay.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblVersionDisplay.Location = New System.Drawing.Point(509, 106)
+		Me.lblVersionDisplay.Name = "lblVersionDisplay"
+		Me.lblVersionDisplay.Size = New System.Drawing.Size(195, 16)
+		Me.lblVersionDisplay.TabIndex = 9
+		'
+		'lblLoginId
+		'
+		Me.lblLoginId.BackColor = System.Drawing.Color.Transparent
+		Me.lblLoginId.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblLoginId.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblLoginId.Location = New System.Drawing.Point(325, 126)
+		Me.lblLoginId.Name = "lblLoginId"
+		Me.lblLoginId.Size = New System.Drawing.Size(176, 16)
+		Me.lblLoginId.TabIndex = 10
+		Me.lblLoginId.Text = "Login ID :"
+		'
+		'lblLoginIdDisplay
+		'
+		Me.lblLoginIdDisplay.BackColor = System.Drawing.Color.Transparent
+		Me.lblLoginIdDisplay.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblLoginIdDisplay.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblLoginIdDisplay.Location = New System.Drawing.Point(509, 126)
+		Me.lblLoginIdDisplay.Name = "lblLoginIdDisplay"
+		Me.lblLoginIdDisplay.Size = New System.Drawing.Size(195, 16)
+		Me.lblLoginIdDisplay.TabIndex = 11
+		'
+		'lblConnectionServer
+		'
+		Me.lblConnectionServer.BackColor = System.Drawing.Color.Transparent
+		Me.lblConnectionServer.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblConnectionServer.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblConnectionServer.Location = New System.Drawing.Point(325, 146)
+		Me.lblConnectionServer.Name = "lblConnectionServer"
+		Me.lblConnectionServer.Size = New System.Drawing.Size(176, 16)
+		Me.lblConnectionServer.TabIndex = 12
+		Me.lblConnectionServer.Text = "Connection Server :"
+		'
+		'lblConnectionServerDisplay
+		'
+		Me.lblConnectionServerDisplay.BackColor = System.Drawing.Color.Transparent
+		Me.lblConnectionServerDisplay.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblConnectionServerDisplay.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblConnectionServerDisplay.Location = New System.Drawing.Point(509, 146)
+		Me.lblConnectionServerDisplay.Name = "lblConnectionServerDisplay"
+		Me.lblConnectionServerDisplay.Size = New System.Drawing.Size(195, 12)
+		Me.lblConnectionServerDisplay.TabIndex = 13
+		'
+		'pctSplash
+		'
+		Me.pctSplash.Location = New System.Drawing.Point(315, 0)
+		Me.pctSplash.Name = "pctSplash"
+		Me.pctSplash.Size = New System.Drawing.Size(120, 256)
+		Me.pctSplash.TabIndex = 14
+		Me.pctSplash.TabStop = False
+		'
+		'lblHost
+		'
+		Me.lblHost.BackColor = System.Drawing.Color.Transparent
+		Me.lblHost.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold)
+		Me.lblHost.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+		Me.lblHost.Location = New System.Drawing.Point(492, 1)
+		Me.lblHost.Name = "lblHost"
+		Me.lblHost.Size = New System.Drawing.Size(308, 20)
+		Me.lblHost.TabIndex = 15
+		'
+		'lblClientOnline
+		'
+		Me.lblClientOnline.BackColor = System.Drawing.Color.Transparent
+		Me.lblClientOnline.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblClientOnline.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblClientOnline.Location = New System.Drawing.Point(325, 21)
+		Me.lblClientOnline.Name = "lblClientOnline"
+		Me.lblClientOnline.Size = New System.Drawing.Size(471, 63)
+		Me.lblClientOnline.TabIndex = 16
+		'
+		'lblStatus
+		'
+		Me.lblStatus.BackColor = System.Drawing.Color.Transparent
+		Me.lblStatus.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold)
+		Me.lblStatus.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(64, Byte), Integer))
+		Me.lblStatus.Location = New System.Drawing.Point(515, 274)
+		Me.lblStatus.Name = "lblStatus"
+		Me.lblStatus.Size = New System.Drawing.Size(280, 16)
+		Me.lblStatus.TabIndex = 17
+		'
+		'tmrTimerCall
+		'
+		Me.tmrTimerCall.Interval = 50000
+		'
 		'frmSplash
 		'
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(115, Byte), Integer), CType(CType(122, Byte), Integer), CType(CType(124, Byte), Integer))
-		Me.ClientSize = New System.Drawing.Size(314, 262)
+		Me.ClientSize = New System.Drawing.Size(803, 329)
 		Me.ControlBox = False
 		Me.Controls.Add(Me.Box)
 		Me.Controls.Add(Me._lblCopyright_1)
@@ -289,7 +441,21 @@ Partial Class frmSplash
 		Me.Controls.Add(Me.pAppOwner_11)
 		Me.Controls.Add(Me.pAppOwner_18)
 		Me.Controls.Add(Me.pAppOwner_13)
+		Me.Controls.Add(Me.lblHost)
+		Me.Controls.Add(Me.lblStatus)
+		Me.Controls.Add(Me.lblClientOnline)
+		Me.Controls.Add(Me.lblConnectionServerDisplay)
+		Me.Controls.Add(Me.lblConnectionServer)
+		Me.Controls.Add(Me.lblLoginIdDisplay)
+		Me.Controls.Add(Me.lblLoginId)
+		Me.Controls.Add(Me.lblVersionDisplay)
+		Me.Controls.Add(Me.lblVersion)
+		Me.Controls.Add(Me.lblParentDisplay)
+		Me.Controls.Add(Me.lblUser)
+		Me.Controls.Add(Me.lblParent)
+		Me.Controls.Add(Me.pctSplash)
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+		Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
 		Me.MaximizeBox = False
 		Me.MinimizeBox = False
 		Me.Name = "frmSplash"
@@ -324,5 +490,19 @@ Partial Class frmSplash
 	Public WithEvents pAppOwner_12 As System.Windows.Forms.PictureBox
 	Public WithEvents pAppOwner_13 As System.Windows.Forms.PictureBox
 	Public WithEvents pAppOwner_18 As System.Windows.Forms.PictureBox
+	Friend WithEvents lblParent As System.Windows.Forms.Label
+	Friend WithEvents lblUser As System.Windows.Forms.Label
+	Friend WithEvents lblParentDisplay As System.Windows.Forms.Label
+	Friend WithEvents lblVersion As System.Windows.Forms.Label
+	Friend WithEvents lblVersionDisplay As System.Windows.Forms.Label
+	Friend WithEvents lblLoginId As System.Windows.Forms.Label
+	Friend WithEvents lblLoginIdDisplay As System.Windows.Forms.Label
+	Friend WithEvents lblConnectionServer As System.Windows.Forms.Label
+	Friend WithEvents lblConnectionServerDisplay As System.Windows.Forms.Label
+	Friend WithEvents pctSplash As System.Windows.Forms.PictureBox
+	Friend WithEvents lblHost As System.Windows.Forms.Label
+	Friend WithEvents lblClientOnline As System.Windows.Forms.Label
+	Friend WithEvents lblStatus As System.Windows.Forms.Label
+	Friend WithEvents tmrTimerCall As System.Windows.Forms.Timer
 #End Region
 End Class

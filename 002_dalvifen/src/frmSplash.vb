@@ -1,9 +1,10 @@
-Friend Class frmSplash
+Partial Friend Class frmSplash
 	Inherits System.Windows.Forms.Form
 	
 	''' <summary>
 	''' Public and declared WithEvents, so code holding this form can reach the instance and bind to
-	''' its events; it is built when the form is constructed, before Load runs.
+	''' its events; it is built when the form is constructed, before Load runs, and Load replaces it
+	''' with one that waits up to 300000 ms.
 	''' </summary>
 	Public WithEvents g_http As New GtsHttp(30000)
 	
@@ -27,6 +28,9 @@ Friend Class frmSplash
 	End Sub
 	
 	Private Sub frmSplash_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+		g_http = New GtsHttp(300000)
+		' The delay notice shows when the work still runs after the timer's interval.
+		tmrTimerCall.Start()
 		
 		' Any failing statement below is skipped and the next one runs, so a settings read or
 		' branding step that throws never stops the form from loading; the splash may then show
@@ -135,6 +139,12 @@ Friend Class frmSplash
 		' that On Error Resume Next let pass.
 		Err.Clear()
 		
+	End Sub
+	
+	Private Sub tmrTimerCall_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrTimerCall.Tick
+		Me.lblStatus.Text = "We have encountered a slight delay in connecting you..."
+		Me.lblStatus.Visible = True
+		Me.lblStatus.Refresh()
 	End Sub
 	''' <summary>
 	''' The method downloads a picture and shows it in pb. It returns True once pb.Image has been

@@ -146,7 +146,7 @@ CheckBack:
         End
     End Sub
     Private Function PathInFolder(ByVal sFolder As String, ByVal sName As String) As String
-        Dim sBase As String = System.IO.Path.GetFullPath(sFolder).TrimEnd("\"c) & "\"
+        Dim sBase As String = System.IO.Path.GetFullPath(sFolder).TrimEnd(System.IO.Path.DirectorySeparatorChar) & System.IO.Path.DirectorySeparatorChar
         Dim sFull As String = System.IO.Path.GetFullPath(System.IO.Path.Combine(sBase, sName))
         If Not sFull.StartsWith(sBase, System.StringComparison.OrdinalIgnoreCase) Then
             Throw New System.IO.IOException("The update file name points outside the application folder.")
