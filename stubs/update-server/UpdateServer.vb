@@ -4,11 +4,6 @@
 ' builds from that folder, and serves each file's bytes under /files/. It prints the port it
 ' listens on, then each request, and runs until it is stopped.
 ' Usage: update-server PORT FOLDER
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text
-
 Module UpdateServer
     Private Const FX_MESSAGE_SECTION As String = "<FXMS>"
 

@@ -1,0 +1,251 @@
+' Runs the updater as a user does, Main as a process in a fresh folder against the update-server
+' stand-in on 127.0.0.1, and its splash and downloads in process.
+Public Class dalvifenTests
+    Private Shared ReadOnly sHere As String = Path.GetDirectoryName(GetType(dalvifenTests).Assembly.Location)
+
+    Private Shared Function NewFolder() As String
+        Dim sFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(sFolder)
+        Return sFolder
+    End Function
+
+    ' Starts the update-server stand-in over sFolder, names as they are, and reads its port.
+    Private Shared Function StartServer(ByVal sFolder As String, ByRef iPort As Integer) As Process
+        Dim info As New ProcessStartInfo("mono", """" & Path.Combine(sHere, "update-server.exe") & """ 0 """ & sFolder & """")
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        info.EnvironmentVariables.Remove("MONO_IOMAP")
+        Dim server As Process = Process.Start(info)
+        iPort = CInt(server.StandardOutput.ReadLine().Split(":"c)(1).Split(" "c)(0))
+        Return server
+    End Function
+
+    ' Answers every request with a file list of one norsavik.exe newer and larger than the bytes it
+    ' then serves.
+    Private Shared Function StartShortServer(ByVal served() As Byte) As Integer
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim sBase As String = "http://127.0.0.1:" & CType(listener.LocalEndpoint, IPEndPoint).Port & "/"
+        Dim sList As String = Replace(Space(14), " ", "<FXMS>") & "norsavik.exe~~9.99.9999.9~~" & sBase & "n~" & (served.Length + 100) & "~" & sBase & "l|"
+        Dim t As New Threading.Thread(
+            Sub()
+                Do
+                    Using client As TcpClient = listener.AcceptTcpClient()
+                        Dim reader As New StreamReader(client.GetStream())
+                        Dim bList As Boolean = reader.ReadLine().Contains("igtsmg")
+                        Do While reader.ReadLine() <> ""
+                        Loop
+                        Dim body() As Byte = If(bList, Text.Encoding.ASCII.GetBytes(sList), served)
+                        Dim head() As Byte = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & body.Length & vbCrLf & vbCrLf)
+                        client.GetStream().Write(head, 0, head.Length)
+                        client.GetStream().Write(body, 0, body.Length)
+                    End Using
+                Loop
+            End Sub)
+        t.IsBackground = True
+        t.Start()
+        Return CType(listener.LocalEndpoint, IPEndPoint).Port
+    End Function
+
+    ' A fresh application folder with the updater and what it loads, and norsavik.exe if asked.
+    Private Shared Function NewApp(ByVal bNorsavik As Boolean) As String
+        Dim sApp As String = Path.Combine(NewFolder(), "app")
+        Directory.CreateDirectory(sApp)
+        For Each sFile As String In Directory.GetFiles(sHere)
+            Dim sName As String = Path.GetFileName(sFile)
+            If sName.EndsWith(".dll") OrElse sName.EndsWith(".so") OrElse sName.StartsWith("dalvifen.exe") OrElse (bNorsavik And sName = "norsavik.exe") Then
+                File.Copy(sFile, Path.Combine(sApp, sName))
+            End If
+        Next
+        Return sApp
+    End Function
+
+    ' Runs the updater in sApp through the proxy on iPort and returns what norsavik.exe logged.
+    Private Shared Function RunMain(ByVal sApp As String, ByVal iPort As Integer, ByVal sArgs As String) As String
+        Dim sLog As String = Path.Combine(sApp, "norsavik.log")
+        File.Delete(sLog)
+        Dim info As New ProcessStartInfo("mono", "dalvifen.exe " & sArgs)
+        info.UseShellExecute = False
+        info.WorkingDirectory = sApp
+        info.EnvironmentVariables("http_proxy") = "http://127.0.0.1:" & iPort
+        Using updater As Process = Process.Start(info)
+            Assert.True(updater.WaitForExit(60000))
+        End Using
+        For i As Integer = 1 To 100
+            If File.Exists(sLog) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Threading.Thread.Sleep(300)
+        Return File.ReadAllText(sLog)
+    End Function
+
+    Private Shared ReadOnly sStarted As String = "norsavik.exe " & DUMMY_KEY & " 16 ABC" & vbLf
+
+    <Fact>
+    Public Sub Main_InstallsTheServedFilesStartsNorsavikAndKeepsThemOnASecondRun()
+        Dim sFolder As String = NewFolder()
+        File.Copy(Path.Combine(sHere, "norsavik.exe"), Path.Combine(sFolder, "norsavik.exe"))
+        File.WriteAllText(Path.Combine(sFolder, "default.lyt"), "served layout")
+        Dim sApp As String = NewApp(False)
+        Dim iPort As Integer
+        Using server As Process = StartServer(sFolder, iPort)
+            Try
+                Assert.Equal(sStarted, RunMain(sApp, iPort, "ABC"))
+                Assert.Equal(File.ReadAllBytes(Path.Combine(sFolder, "norsavik.exe")), File.ReadAllBytes(Path.Combine(sApp, "norsavik.exe")))
+                Assert.Equal("served layout", File.ReadAllText(Path.Combine(sApp, "default.lyt")))
+
+                ' With the versions equal nothing is downloaded: a marked norsavik.exe and a
+                ' changed default.lyt stay.
+                File.WriteAllText(Path.Combine(sApp, "default.lyt"), "my layout")
+                Using exe As New FileStream(Path.Combine(sApp, "norsavik.exe"), FileMode.Append)
+                    exe.WriteByte(7)
+                End Using
+                Assert.Equal(sStarted, RunMain(sApp, iPort, "ABC"))
+                Assert.Equal(New FileInfo(Path.Combine(sFolder, "norsavik.exe")).Length + 1, New FileInfo(Path.Combine(sApp, "norsavik.exe")).Length)
+                Assert.Equal("my layout", File.ReadAllText(Path.Combine(sApp, "default.lyt")))
+            Finally
+                server.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Main_RefusesANameOutsideTheFolderAndStartsNorsavikAllTheSame()
+        Dim sFolder As String = NewFolder()
+        ' Written by the shell, as Mono's path mapping would turn the backslash into a separator.
+        Process.Start(New ProcessStartInfo("sh", "-c ""echo outside > '..\outside.txt'""") With {.UseShellExecute = False, .WorkingDirectory = sFolder}).WaitForExit()
+        Dim sApp As String = NewApp(True)
+        Dim iPort As Integer
+        Using server As Process = StartServer(sFolder, iPort)
+            Try
+                Assert.Equal(sStarted, RunMain(sApp, iPort, "ABC"))
+                Assert.False(File.Exists(Path.Combine(Path.GetDirectoryName(sApp), "outside.txt")))
+            Finally
+                server.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Main_DoesNotInstallADownloadShorterThanAnnounced()
+        Dim sApp As String = NewApp(True)
+        Assert.Equal(sStarted, RunMain(sApp, StartShortServer(New Byte() {1, 2, 3}), "ABC"))
+        Assert.Equal(File.ReadAllBytes(Path.Combine(sHere, "norsavik.exe")), File.ReadAllBytes(Path.Combine(sApp, "norsavik.exe")))
+    End Sub
+
+    <Fact>
+    Public Sub Main_StartsNorsavikWhenTheServerIsUnreachable()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim iPort As Integer = CType(listener.LocalEndpoint, IPEndPoint).Port
+        listener.Stop()
+        Assert.Equal(sStarted, RunMain(NewApp(True), iPort, "ABC"))
+    End Sub
+
+    Private Class Splash
+        Inherits frmSplash
+        Public Sub DoubleClickIt()
+            OnDoubleClick(EventArgs.Empty)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub Splash_ShowsTheBrandOfTheParentCompanyAndClosesOnADoubleClick()
+        Try
+            PARENT_COMPANY_ID = ParentCompanyId.NorreDex
+            Using f As New frmSplash
+                f.Show()
+                Assert.True(f.pAppOwner_3.Visible)
+                Assert.False(f.pAppOwner_1.Visible)
+                Assert.False(f._lblCopyright_0.Visible)
+                Assert.StartsWith("AldaBex INC.", f._lblCopyright_1.Text)
+            End Using
+            PARENT_COMPANY_ID = ParentCompanyId.AlteNo
+            Using f As New frmSplash
+                f.Show()
+                Assert.True(f.pAppOwner_18.Visible)
+                For Each c As Control In New Control() {f, f.Box, f.lblUserDisplay, f.ProgressBar1, f._lblCopyright_0}
+                    Assert.Equal(ColorTranslator.FromOle(5257269), c.BackColor)
+                Next
+            End Using
+            PARENT_COMPANY_ID = ParentCompanyId.RallaVoUK
+            Using f As New Splash
+                f.Show()
+                Assert.True(f.pAppOwner_1.Visible)
+                Assert.True(f._lblCopyright_0.Visible)
+                Assert.StartsWith("RallaVo UK assumes", f._lblCopyright_1.Text)
+                ' The controls of the second design stand beside the first, each in full.
+                For Each c As Control In New Control() {f.lblParent, f.lblUser, f.lblParentDisplay, f.lblVersion, f.lblVersionDisplay, f.lblLoginId, f.lblLoginIdDisplay, f.lblConnectionServer, f.lblConnectionServerDisplay, f.pctSplash, f.lblHost, f.lblClientOnline, f.lblStatus}
+                    Assert.True(c.Visible And f.ClientRectangle.Contains(c.Bounds))
+                    Assert.True(c.Left >= f.Box.Right And c.Left >= f.pAppOwner_1.Right And c.Left >= f._lblCopyright_1.Right)
+                Next
+                f.DoubleClickIt()
+                Assert.False(f.Visible)
+            End Using
+        Finally
+            PARENT_COMPANY_ID = ParentCompanyId.RallaVoUK
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Splash_ShowsTheDelayNoticeWhenTheWorkOutlastsTheTimer()
+        Using f As New frmSplash
+            f.tmrTimerCall.Interval = 200
+            f.Show()
+            Assert.Equal("", f.lblStatus.Text)
+            Dim tEnd As DateTime = DateTime.Now.AddSeconds(10)
+            Do While f.lblStatus.Text = "" AndAlso DateTime.Now < tEnd
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.Equal("We have encountered a slight delay in connecting you...", f.lblStatus.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteGet_GoesThroughTheProxyServerSettings()
+        Dim sFolder As String = NewFolder()
+        File.Copy(Path.Combine(sHere, "norsavik.exe"), Path.Combine(sFolder, "norsavik.exe"))
+        Dim iPort As Integer
+        Using server As Process = StartServer(sFolder, iPort)
+            Try
+                SaveSetting("norsavik", "Main", "ProxyServer", "127.0.0.1")
+                SaveSetting("norsavik", "Main", "ProxyPort", iPort.ToString())
+                SaveSetting("norsavik", "Main", "ProxyUserId", "user")
+                SaveSetting("norsavik", "Main", "ProxyPassword", "secret")
+                Dim sReply As String = New GtsHttp(30000).ExecuteGet("http://live.updates.example/igtsmg/igtsmg.dll?gtsmg?x")
+                Assert.StartsWith("norsavik.exe~~1.02.0003.4~~", Split(sReply, "<FXMS>")(14))
+            Finally
+                DeleteSetting("norsavik", "Main")
+                server.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoadWebImageToPictureBox_ShowsADownloadedPictureOrKeepsTheOldOne()
+        Dim sFolder As String = NewFolder()
+        Using b As New Bitmap(7, 5)
+            b.Save(Path.Combine(sFolder, "logo.png"), Imaging.ImageFormat.Png)
+        End Using
+        File.WriteAllText(Path.Combine(sFolder, "note.txt"), "no picture")
+        Dim iPort As Integer
+        Using server As Process = StartServer(sFolder, iPort), f As New frmSplash, pb As New PictureBox
+            Try
+                Assert.True(f.LoadWebImageToPictureBox(pb, "127.0.0.1:" & iPort & "/files/logo.png"))
+                Dim img As Image = pb.Image
+                Assert.Equal(New Size(7, 5), img.Size)
+                Assert.False(f.LoadWebImageToPictureBox(pb, "http://127.0.0.1:" & iPort & "/files/note.txt"))
+                Assert.Same(img, pb.Image)
+            Finally
+                server.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FileVersionNo_GivesTheVersionOfAFileOrEmptyWhereThereIsNone()
+        Assert.Equal("1.02.0003.4", FileVersionNo(Path.Combine(sHere, "norsavik.exe")))
+        Assert.Equal("", FileVersionNo(Path.Combine(sHere, "missing.exe")))
+    End Sub
+End Class
