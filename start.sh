@@ -10,6 +10,9 @@ case "$part" in
     alveRa)
         dotnet build 003_alveRa/example -nologo -v q >&2 || exit 1
         mono 003_alveRa/example/bin/Debug/net48/alveRa.Example.exe "$@" ;;
+    CTDROPDATELib)
+        dotnet build 001_CTDROPDATELib/example -nologo -v q >&2 || exit 1
+        mono 001_CTDROPDATELib/example/bin/Debug/net48/CTDROPDATELib.Example.exe "$@" ;;
     dalvifen)
         for p in stubs/update-server stubs/norsavik 002_dalvifen/src; do
             dotnet build $p -nologo -v q >&2 || exit 1

@@ -2,7 +2,8 @@
  * Declares the creatable COM class for the control. Using new creates the COM object by its Guid.
  * Each extern method forwards through the runtime to the matching dispatch member, so its DispId
  * must equal the one in _DctDropDate. Events come from the source interface listed in
- * ComSourceInterfaces, whose string is a null-separated list that ends in a double null.
+ * ComSourceInterfaces, whose string is a null-separated list that ends in a double null; the
+ * runtime binds the extern events of _DctDropDateEvents_Event to them through its provider.
  */
 using System;
 using System.Reflection;
@@ -62,5 +63,33 @@ namespace CTDROPDATELib
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(-552)]
 		public virtual extern void AboutBox();
+
+		public virtual extern event _DctDropDateEvents_ClickEventHandler Click;
+
+		public virtual extern event _DctDropDateEvents_DblClickEventHandler DblClick;
+
+		public virtual extern event _DctDropDateEvents_KeyDownEventHandler KeyDown;
+
+		public virtual extern event _DctDropDateEvents_KeyPressEventHandler KeyPress;
+
+		public virtual extern event _DctDropDateEvents_KeyUpEventHandler KeyUp;
+
+		public virtual extern event _DctDropDateEvents_MouseDownEventHandler MouseDown;
+
+		public virtual extern event _DctDropDateEvents_MouseMoveEventHandler MouseMove;
+
+		public virtual extern event _DctDropDateEvents_MouseUpEventHandler MouseUp;
+
+		public virtual extern event _DctDropDateEvents_CtrlErrorEventHandler CtrlError;
+
+		public virtual extern event _DctDropDateEvents_ChangeEventHandler Change;
+
+		public virtual extern event _DctDropDateEvents_ClickDropEventHandler ClickDrop;
+
+		public virtual extern event _DctDropDateEvents_ClickSpinEventHandler ClickSpin;
+
+		public virtual extern event _DctDropDateEvents_MouseOnEventHandler MouseOn;
+
+		public virtual extern event _DctDropDateEvents_FirstDrawEventHandler FirstDraw;
 	}
 }
