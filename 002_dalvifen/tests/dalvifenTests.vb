@@ -72,10 +72,9 @@ Public Class dalvifenTests
             Assert.True(updater.WaitForExit(60000))
         End Using
         For i As Integer = 1 To 100
-            If File.Exists(sLog) Then Exit For
+            If File.Exists(sLog) AndAlso File.ReadAllText(sLog).Contains("norsavik.exe ") Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Threading.Thread.Sleep(300)
         Return File.ReadAllText(sLog)
     End Function
 
@@ -103,6 +102,26 @@ Public Class dalvifenTests
                 Assert.Equal(sStarted, RunMain(sApp, iPort, "ABC"))
                 Assert.Equal(New FileInfo(Path.Combine(sFolder, "norsavik.exe")).Length + 1, New FileInfo(Path.Combine(sApp, "norsavik.exe")).Length)
                 Assert.Equal("my layout", File.ReadAllText(Path.Combine(sApp, "default.lyt")))
+            Finally
+                server.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Main_WritesAPackageUnderItsOwnNameAndStartsIt()
+        Dim sFolder As String = NewFolder()
+        Directory.CreateDirectory(Path.Combine(sFolder, "packages", "tool.dat"))
+        ' The norsavik stand-in serves as the package: started, it logs its own name.
+        File.Copy(Path.Combine(sHere, "norsavik.exe"), Path.Combine(sFolder, "packages", "tool.dat", "setup.exe"))
+        Dim sApp As String = NewApp(True)
+        Dim iPort As Integer
+        Using server As Process = StartServer(sFolder, iPort)
+            Try
+                Dim sLog As String = RunMain(sApp, iPort, "ABC")
+                Assert.Contains("setup.exe " & vbLf, sLog)
+                Assert.Contains(sStarted, sLog)
+                Assert.Equal(File.ReadAllBytes(Path.Combine(sHere, "norsavik.exe")), File.ReadAllBytes(Path.Combine(sApp, "setup.exe")))
             Finally
                 server.Kill()
             End Try
