@@ -9,16 +9,20 @@ Public Class dalvifenTests
         Return sFolder
     End Function
 
-    ' Starts the update-server stand-in over sFolder, names as they are, and reads its port.
-    Private Shared Function StartServer(ByVal sFolder As String, ByRef iPort As Integer) As Process
+    ' Runs work against the update-server stand-in over sFolder, names as they are, given its port.
+    Private Shared Sub WithServer(ByVal sFolder As String, ByVal work As Action(Of Integer))
         Dim info As New ProcessStartInfo("mono", """" & Path.Combine(sHere, "update-server.exe") & """ 0 """ & sFolder & """")
         info.UseShellExecute = False
         info.RedirectStandardOutput = True
         info.EnvironmentVariables.Remove("MONO_IOMAP")
-        Dim server As Process = Process.Start(info)
-        iPort = CInt(server.StandardOutput.ReadLine().Split(":"c)(1).Split(" "c)(0))
-        Return server
-    End Function
+        Using server As Process = Process.Start(info)
+            Try
+                work(CInt(server.StandardOutput.ReadLine().Split(":"c)(1).Split(" "c)(0)))
+            Finally
+                server.Kill()
+            End Try
+        End Using
+    End Sub
 
     ' Answers every request with a file list of one norsavik.exe newer and larger than the bytes it
     ' then serves.
@@ -86,9 +90,8 @@ Public Class dalvifenTests
         File.Copy(Path.Combine(sHere, "norsavik.exe"), Path.Combine(sFolder, "norsavik.exe"))
         File.WriteAllText(Path.Combine(sFolder, "default.lyt"), "served layout")
         Dim sApp As String = NewApp(False)
-        Dim iPort As Integer
-        Using server As Process = StartServer(sFolder, iPort)
-            Try
+        WithServer(sFolder,
+            Sub(iPort)
                 Assert.Equal(sStarted, RunMain(sApp, iPort, "ABC"))
                 Assert.Equal(File.ReadAllBytes(Path.Combine(sFolder, "norsavik.exe")), File.ReadAllBytes(Path.Combine(sApp, "norsavik.exe")))
                 Assert.Equal("served layout", File.ReadAllText(Path.Combine(sApp, "default.lyt")))
@@ -102,10 +105,7 @@ Public Class dalvifenTests
                 Assert.Equal(sStarted, RunMain(sApp, iPort, "ABC"))
                 Assert.Equal(New FileInfo(Path.Combine(sFolder, "norsavik.exe")).Length + 1, New FileInfo(Path.Combine(sApp, "norsavik.exe")).Length)
                 Assert.Equal("my layout", File.ReadAllText(Path.Combine(sApp, "default.lyt")))
-            Finally
-                server.Kill()
-            End Try
-        End Using
+            End Sub)
     End Sub
 
     <Fact>
@@ -115,17 +115,13 @@ Public Class dalvifenTests
         ' The norsavik stand-in serves as the package: started, it logs its own name.
         File.Copy(Path.Combine(sHere, "norsavik.exe"), Path.Combine(sFolder, "packages", "tool.dat", "setup.exe"))
         Dim sApp As String = NewApp(True)
-        Dim iPort As Integer
-        Using server As Process = StartServer(sFolder, iPort)
-            Try
+        WithServer(sFolder,
+            Sub(iPort)
                 Dim sLog As String = RunMain(sApp, iPort, "ABC")
                 Assert.Contains("setup.exe " & vbLf, sLog)
                 Assert.Contains(sStarted, sLog)
                 Assert.Equal(File.ReadAllBytes(Path.Combine(sHere, "norsavik.exe")), File.ReadAllBytes(Path.Combine(sApp, "setup.exe")))
-            Finally
-                server.Kill()
-            End Try
-        End Using
+            End Sub)
     End Sub
 
     <Fact>
@@ -134,15 +130,11 @@ Public Class dalvifenTests
         ' Written by the shell, as Mono's path mapping would turn the backslash into a separator.
         Process.Start(New ProcessStartInfo("sh", "-c ""echo outside > '..\outside.txt'""") With {.UseShellExecute = False, .WorkingDirectory = sFolder}).WaitForExit()
         Dim sApp As String = NewApp(True)
-        Dim iPort As Integer
-        Using server As Process = StartServer(sFolder, iPort)
-            Try
+        WithServer(sFolder,
+            Sub(iPort)
                 Assert.Equal(sStarted, RunMain(sApp, iPort, "ABC"))
                 Assert.False(File.Exists(Path.Combine(Path.GetDirectoryName(sApp), "outside.txt")))
-            Finally
-                server.Kill()
-            End Try
-        End Using
+            End Sub)
     End Sub
 
     <Fact>
@@ -225,20 +217,19 @@ Public Class dalvifenTests
     Public Sub ExecuteGet_GoesThroughTheProxyServerSettings()
         Dim sFolder As String = NewFolder()
         File.Copy(Path.Combine(sHere, "norsavik.exe"), Path.Combine(sFolder, "norsavik.exe"))
-        Dim iPort As Integer
-        Using server As Process = StartServer(sFolder, iPort)
-            Try
-                SaveSetting("norsavik", "Main", "ProxyServer", "127.0.0.1")
-                SaveSetting("norsavik", "Main", "ProxyPort", iPort.ToString())
-                SaveSetting("norsavik", "Main", "ProxyUserId", "user")
-                SaveSetting("norsavik", "Main", "ProxyPassword", "secret")
-                Dim sReply As String = New GtsHttp(30000).ExecuteGet("http://live.updates.example/igtsmg/igtsmg.dll?gtsmg?x")
-                Assert.StartsWith("norsavik.exe~~1.02.0003.4~~", Split(sReply, "<FXMS>")(14))
-            Finally
-                DeleteSetting("norsavik", "Main")
-                server.Kill()
-            End Try
-        End Using
+        WithServer(sFolder,
+            Sub(iPort)
+                Try
+                    SaveSetting("norsavik", "Main", "ProxyServer", "127.0.0.1")
+                    SaveSetting("norsavik", "Main", "ProxyPort", iPort.ToString())
+                    SaveSetting("norsavik", "Main", "ProxyUserId", "user")
+                    SaveSetting("norsavik", "Main", "ProxyPassword", "secret")
+                    Dim sReply As String = New GtsHttp(30000).ExecuteGet("http://live.updates.example/igtsmg/igtsmg.dll?gtsmg?x")
+                    Assert.StartsWith("norsavik.exe~~1.02.0003.4~~", Split(sReply, "<FXMS>")(14))
+                Finally
+                    DeleteSetting("norsavik", "Main")
+                End Try
+            End Sub)
     End Sub
 
     <Fact>
@@ -248,17 +239,15 @@ Public Class dalvifenTests
             b.Save(Path.Combine(sFolder, "logo.png"), Imaging.ImageFormat.Png)
         End Using
         File.WriteAllText(Path.Combine(sFolder, "note.txt"), "no picture")
-        Dim iPort As Integer
-        Using server As Process = StartServer(sFolder, iPort), f As New frmSplash, pb As New PictureBox
-            Try
-                Assert.True(f.LoadWebImageToPictureBox(pb, "127.0.0.1:" & iPort & "/files/logo.png"))
-                Dim img As Image = pb.Image
-                Assert.Equal(New Size(7, 5), img.Size)
-                Assert.False(f.LoadWebImageToPictureBox(pb, "http://127.0.0.1:" & iPort & "/files/note.txt"))
-                Assert.Same(img, pb.Image)
-            Finally
-                server.Kill()
-            End Try
+        Using f As New frmSplash, pb As New PictureBox
+            WithServer(sFolder,
+                Sub(iPort)
+                    Assert.True(f.LoadWebImageToPictureBox(pb, "127.0.0.1:" & iPort & "/files/logo.png"))
+                    Dim img As Image = pb.Image
+                    Assert.Equal(New Size(7, 5), img.Size)
+                    Assert.False(f.LoadWebImageToPictureBox(pb, "http://127.0.0.1:" & iPort & "/files/note.txt"))
+                    Assert.Same(img, pb.Image)
+                End Sub)
         End Using
     End Sub
 
