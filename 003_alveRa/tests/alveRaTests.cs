@@ -48,6 +48,12 @@ namespace alveRa.Tests
             return false;
         }
 
+        // A dot of the point drawn at p.
+        static bool Dot(Bitmap b, PointF p, Func<Color, bool> match)
+        {
+            return Any(b, p.X, p.Y, 2, match);
+        }
+
         static bool Green(Color c) { return c.G > 80 && c.R < 60 && c.B < 60; }
         static bool Red(Color c) { return c.R > 150 && c.G < 80 && c.B < 80; }
 
@@ -89,14 +95,15 @@ namespace alveRa.Tests
             chart.AddTick("1.3008", DateTime.Now);
             Bitmap b = Paint(chart);
             RectangleF f = Frame(b, Color.White);
-            Assert.True(Any(b, At(f, 0, 1.3, 1.298, 1.302).X, At(f, 0, 1.3, 1.298, 1.302).Y, 2, Green));
-            Assert.True(Any(b, At(f, 1, 1.3008, 1.298, 1.302).X, At(f, 1, 1.3008, 1.298, 1.302).Y, 2, Green));
+            PointF open = At(f, 0, 1.3, 1.298, 1.302);
+            Assert.True(Dot(b, open, Green));
+            Assert.True(Dot(b, At(f, 1, 1.3008, 1.298, 1.302), Green));
 
             chart.AddTick("1.3004", DateTime.Now);
             b = Paint(chart);
-            Assert.False(Any(b, At(f, 0, 1.3, 1.298, 1.302).X, At(f, 0, 1.3, 1.298, 1.302).Y, 2, Green));
-            Assert.True(Any(b, At(f, 0, 1.3, 1.298, 1.302).X, At(f, 0, 1.3, 1.298, 1.302).Y, 2, Red));
-            Assert.True(Any(b, At(f, 2, 1.3004, 1.298, 1.302).X, At(f, 2, 1.3004, 1.298, 1.302).Y, 2, Red));
+            Assert.False(Dot(b, open, Green));
+            Assert.True(Dot(b, open, Red));
+            Assert.True(Dot(b, At(f, 2, 1.3004, 1.298, 1.302), Red));
         }
 
         [Fact]
@@ -107,14 +114,12 @@ namespace alveRa.Tests
             chart.AddTick("1.3025", DateTime.Now);
             Bitmap b = Paint(chart);
             RectangleF f = Frame(b, Color.White);
-            PointF p = At(f, 1, 1.3025, 1.2988, 1.3028);
-            Assert.True(Any(b, p.X, p.Y, 2, Green));
+            Assert.True(Dot(b, At(f, 1, 1.3025, 1.2988, 1.3028), Green));
 
             // 1.2950 passes the bottom of 1.2988: ten steps down, to 1.2948 to 1.2988.
             chart.AddTick("1.2950", DateTime.Now);
             b = Paint(chart);
-            p = At(f, 2, 1.2950, 1.2948, 1.2988);
-            Assert.True(Any(b, p.X, p.Y, 2, Red));
+            Assert.True(Dot(b, At(f, 2, 1.2950, 1.2948, 1.2988), Red));
         }
 
         [Fact]
@@ -126,10 +131,8 @@ namespace alveRa.Tests
                 chart.AddTick(i == 6 ? "1.3016" : "1.3000", DateTime.Now);
             Bitmap b = Paint(chart);
             RectangleF f = Frame(b, Color.White);
-            PointF first = At(f, 0, 1.3016, 1.298, 1.302);
-            PointF last = At(f, 29, 1.3, 1.298, 1.302);
-            Assert.True(Any(b, first.X, first.Y, 2, Red));
-            Assert.True(Any(b, last.X, last.Y, 2, Red));
+            Assert.True(Dot(b, At(f, 0, 1.3016, 1.298, 1.302), Red));
+            Assert.True(Dot(b, At(f, 29, 1.3, 1.298, 1.302), Red));
         }
 
         [Fact]
