@@ -44,7 +44,7 @@ Class GtsHttp
 
             Return rtn_str
         Catch Ex As Exception
-            request.Abort()
+            If Not request Is Nothing Then request.Abort()
             Throw Ex
         Finally
             If Not response Is Nothing Then response.Close()
@@ -91,7 +91,7 @@ Class GtsHttp
             Return ms.ToArray
 
         Catch Ex As Exception
-            request.Abort()
+            If Not request Is Nothing Then request.Abort()
             Throw Ex
         Finally
             If Not response Is Nothing Then response.Close()

@@ -159,7 +159,7 @@ Partial Friend Class frmSplash
 		Dim x As Boolean
 		
 		Try
-			If strImageFile.ToLower.StartsWith("http://") = False Then
+			If strImageFile.ToLower.StartsWith("http://") = False And strImageFile.ToLower.StartsWith("https://") = False Then
 				strImageFile = "http://" & strImageFile
 			End If
 			

@@ -95,7 +95,9 @@ Module modmain
             On Error GoTo CheckBack:
             Dim strVersionNo As String = ""
             strVersionNo = FileVersionNo(strNetFile)
-            If strVersionNo < msgline(2) Then
+            ' Compared part by part as numbers, so 1.02.0003.10 is newer than 1.02.0003.4; with no
+            ' file in place the update is installed.
+            If strVersionNo = "" OrElse New Version(strVersionNo) < New Version(msgline(2)) Then
                 lFile = FreeFile()
                 frmSplash.ProgressBar1.Visible = True
                 frmSplash.ProgressBar1.Value = 0

@@ -24,13 +24,13 @@ Public Class dalvifenTests
         End Using
     End Sub
 
-    ' Answers every request with a file list of one norsavik.exe newer and larger than the bytes it
-    ' then serves.
-    Private Shared Function StartShortServer(ByVal served() As Byte) As Integer
+    ' Answers every request with a file list of one norsavik.exe of the version and size given, and
+    ' serves the bytes given.
+    Private Shared Function StartListServer(ByVal served() As Byte, ByVal sVersion As String, ByVal iSize As Integer) As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Dim sBase As String = "http://127.0.0.1:" & CType(listener.LocalEndpoint, IPEndPoint).Port & "/"
-        Dim sList As String = Replace(Space(14), " ", "<FXMS>") & "norsavik.exe~~9.99.9999.9~~" & sBase & "n~" & (served.Length + 100) & "~" & sBase & "l|"
+        Dim sList As String = Replace(Space(14), " ", "<FXMS>") & "norsavik.exe~~" & sVersion & "~~" & sBase & "n~" & iSize & "~" & sBase & "l|"
         Dim t As New Threading.Thread(
             Sub()
                 Do
@@ -140,8 +140,18 @@ Public Class dalvifenTests
     <Fact>
     Public Sub Main_DoesNotInstallADownloadShorterThanAnnounced()
         Dim sApp As String = NewApp(True)
-        Assert.Equal(sStarted, RunMain(sApp, StartShortServer(New Byte() {1, 2, 3}), "ABC"))
+        Assert.Equal(sStarted, RunMain(sApp, StartListServer(New Byte() {1, 2, 3}, "9.99.9999.9", 103), "ABC"))
         Assert.Equal(File.ReadAllBytes(Path.Combine(sHere, "norsavik.exe")), File.ReadAllBytes(Path.Combine(sApp, "norsavik.exe")))
+    End Sub
+
+    <Fact>
+    Public Sub Main_InstallsAVersionNewerByAPartOfMoreDigits()
+        ' 1.02.0003.10 is newer than the 1.02.0003.4 in place, though lower as text.
+        Dim served() As Byte = File.ReadAllBytes(Path.Combine(sHere, "norsavik.exe"))
+        ReDim Preserve served(served.Length)
+        Dim sApp As String = NewApp(True)
+        Assert.Equal(sStarted, RunMain(sApp, StartListServer(served, "1.02.0003.10", served.Length), "ABC"))
+        Assert.Equal(served, File.ReadAllBytes(Path.Combine(sApp, "norsavik.exe")))
     End Sub
 
     <Fact>
@@ -232,6 +242,17 @@ Public Class dalvifenTests
             End Sub)
     End Sub
 
+    Private Class FolderRequests
+        Implements IWebRequestCreate
+        Private ReadOnly sFolder As String
+        Public Sub New(ByVal sFolder As String)
+            Me.sFolder = sFolder
+        End Sub
+        Public Function Create(ByVal address As Uri) As WebRequest Implements IWebRequestCreate.Create
+            Return WebRequest.Create(New Uri(Path.Combine(sFolder, address.AbsolutePath.Substring(1))))
+        End Function
+    End Class
+
     <Fact>
     Public Sub LoadWebImageToPictureBox_ShowsADownloadedPictureOrKeepsTheOldOne()
         Dim sFolder As String = NewFolder()
@@ -243,8 +264,11 @@ Public Class dalvifenTests
             WithServer(sFolder,
                 Sub(iPort)
                     Assert.True(f.LoadWebImageToPictureBox(pb, "127.0.0.1:" & iPort & "/files/logo.png"))
+                    Assert.Equal(New Size(7, 5), pb.Image.Size)
+                    ' An https address is fetched as given: here the file in sFolder answers it.
+                    WebRequest.RegisterPrefix("https://images.test/", New FolderRequests(sFolder))
+                    Assert.True(f.LoadWebImageToPictureBox(pb, "https://images.test/logo.png"))
                     Dim img As Image = pb.Image
-                    Assert.Equal(New Size(7, 5), img.Size)
                     Assert.False(f.LoadWebImageToPictureBox(pb, "http://127.0.0.1:" & iPort & "/files/note.txt"))
                     Assert.Same(img, pb.Image)
                 End Sub)
