@@ -6,7 +6,7 @@
  * trims the list to the points on screen, shifts the window whenever a price reaches its edge and
  * requests a repaint. OnPaint computes the layout through SetupGrid whenever the cached area has
  * been reset, then DrawGrid draws the grid, labels and points from the shared window fields. Pens
- * and brushes are created lazily in DrawGrid and dropped by the colour setters so the next paint
+ * and brushes are created lazily in DrawGrid and disposed by the colour setters so the next paint
  * rebuilds them, and the mouse handlers map the cursor to a stored point for a tooltip.
  */
 using System;
@@ -104,8 +104,8 @@ namespace alveRa
 
         #region dims
         /// <summary>
-        /// RectangleF.Empty tells OnPaint to recompute the layout; OnResize and test set it to
-        /// that.
+        /// RectangleF.Empty tells OnPaint to recompute the layout; SetupLine, OnResize and test set
+        /// it to that.
         /// </summary>
         private RectangleF _gridArea;	//the rectangle in which drawing takes place, so the distance from the edge
         #region grid
@@ -132,13 +132,13 @@ namespace alveRa
         }
 
         /// <summary>
-        /// Nulling the cached pen and brush makes DrawGrid rebuild them with the new colour on the
-        /// next paint; Empty falls back to green.
+        /// Disposing and nulling the cached pen and brush makes DrawGrid rebuild them with the new
+        /// colour on the next paint; Empty falls back to green.
         /// </summary>
         public Color colorUp
         {
             get { return _colorUp; }
-            set { _colorUp = value; _penUp = null; _brushUp = null; Invalidate(); }
+            set { _colorUp = value; _penUp?.Dispose(); _penUp = null; _brushUp?.Dispose(); _brushUp = null; Invalidate(); }
         }
 
         /// <summary>
@@ -147,7 +147,7 @@ namespace alveRa
         public Color colorDown
         {
             get { return _colorDown; }
-            set { _colorDown = value; _penDown = null; _brushDown = null; Invalidate(); }
+            set { _colorDown = value; _penDown?.Dispose(); _penDown = null; _brushDown?.Dispose(); _brushDown = null; Invalidate(); }
         }
 
         /// <summary>
@@ -156,7 +156,7 @@ namespace alveRa
         public Color colorGridLight
         {
             get { return _colorGridLight; }
-            set { _colorGridLight = value; _penGridLight = null; Invalidate(); }
+            set { _colorGridLight = value; _penGridLight?.Dispose(); _penGridLight = null; Invalidate(); }
         }
 
         /// <summary>
@@ -165,7 +165,7 @@ namespace alveRa
         public Color colorGridDark
         {
             get { return _colorGridDark; }
-            set { _colorGridDark = value; _penGridDark = null; Invalidate(); }
+            set { _colorGridDark = value; _penGridDark?.Dispose(); _penGridDark = null; Invalidate(); }
         }
 
         /// <summary>
@@ -174,7 +174,7 @@ namespace alveRa
         public Color colorFontColor
         {
             get { return _colorFontColor; }
-            set { _colorFontColor = value; _brushFont = null; Invalidate(); }
+            set { _colorFontColor = value; _brushFont?.Dispose(); _brushFont = null; Invalidate(); }
         }
         #endregion
 
@@ -238,7 +238,8 @@ namespace alveRa
         /// Reserves a right margin as wide as the opening bid's text for price labels and a bottom
         /// margin for times. The date step divides the points by the number of time labels that fit
         /// minus one: a width of 600 over a 100-pixel label gives floor(6 - 1) = 5, so 30 / 5 = 6.
-        /// Any exception leaves the fields after it with their earlier values.
+        /// Both the divisor and the step are at least 1, so a narrow or very wide chart still
+        /// draws its points. Any exception leaves the fields after it with their earlier values.
         /// </summary>
         private void SetupGrid(Graphics g)
         {
@@ -256,16 +257,15 @@ namespace alveRa
                 // A fixed sample string sets the width reserved for each time label.
                 _textDateSize = g.MeasureString("---12:00:00-AM---", Font); //Enough space for seconds and am/pm
 
-                _dateStep = (byte)(this._pointsOnScreen / ((byte)(Math.Floor(_gridArea.Width / _textDateSize.Width - 1.0f))));
+                _dateStep = (byte)Math.Max(1, this._pointsOnScreen / Math.Max(1, (int)Math.Floor(_gridArea.Width / _textDateSize.Width - 1.0f)));
 
                 // Number of price label rows that fit: the area height over the text height plus
                 // two pixels of gap.
                 byte _precision = (byte)(_gridArea.Height / (_textSize.Height + 2.0f));
 
-                // 10 / rows is integer division before the cast. With 4 rows the step is 2, so
-                // every second of the nine price lines is labelled; 11 or more rows give 0, which
-                // is raised to 1 below.
-                _priceStep = (byte)Math.Ceiling((double)(10 / _precision));
+                // 10 / rows rounded up. With 4 rows the step is 3 and with 6 to 9 rows 2, so no
+                // more labels are drawn than fit; 10 or more rows give 1.
+                _priceStep = (byte)Math.Ceiling(10d / _precision);
 
                 if (_priceStep <= 1)
                     _priceStep = 1;
@@ -283,6 +283,7 @@ namespace alveRa
         /// </summary>
         private void DrawGrid(Graphics g)
         {
+            Region oldClip = null, newClip = null;
             try
             {
                 if (!_gridInitialized)
@@ -294,12 +295,12 @@ namespace alveRa
 
                 // oldClip limits plotted points to the inner rectangle, so bids outside the window
                 // are cut off; newClip, the whole control, lets labels in the margins show.
-                Region oldClip = new Region(_gridArea);	//save the clip rect to view- so its does not get the artifacts
-                Region newClip = new Region(new Rectangle(0, 0, this.Width, this.Height));
+                oldClip = new Region(_gridArea);	//save the clip rect to view- so its does not get the artifacts
+                newClip = new Region(new Rectangle(0, 0, this.Width, this.Height));
                 g.Clip = newClip;
 
-                // The colour setters null these objects, so a changed colour is picked up here;
-                // defaults apply when no colour was set.
+                // The colour setters dispose and null these objects, so a changed colour is picked
+                // up here; defaults apply when no colour was set.
                 if (_penGridDark == null)
                 {
                     if (_colorGridDark == Color.Empty)
@@ -453,6 +454,12 @@ namespace alveRa
             }
             catch
             { }
+            finally
+            {
+                // g.Clip keeps its own copy, so both regions are released on every paint.
+                if (oldClip != null) oldClip.Dispose();
+                if (newClip != null) newClip.Dispose();
+            }
         }
 
         /// <summary>
@@ -587,15 +594,17 @@ namespace alveRa
         public void SetupLine(string Bid, string BidLow, string AskHigh, string Pair, CurrencyPairs cpid, byte Precision)
         {
             // Example: bid 1.3000, low 1.2900, high 1.3100 and precision 4 give w = 0.002, a step
-            // of 0.0004 and a final window of 1.2980 to 1.3020, ten steps centred on the bid. A
-            // parse failure jumps to the catch, keeping the fields assigned so far and adding no
-            // tick.
+            // of 0.0004 and a final window of 1.2980 to 1.3020, ten steps centred on the bid.
+            // Parsed outside the try, as in AddTick, so a price the current culture cannot read
+            // throws to the caller and no field is changed.
+            double dBid = Convert.ToDouble(Bid);
+            double dLow = Convert.ToDouble(BidLow);
+            double dHigh = Convert.ToDouble(AskHigh);
+
             try
             {
                 _firstBid = Bid;
-                double dBid = Convert.ToDouble(Bid);
-                double dLow = Convert.ToDouble(BidLow);
-                double dHigh = Convert.ToDouble(AskHigh);
+                _gridArea = RectangleF.Empty;
 
                 _CurrencyPair = Pair;
                 _CurrencyPairId = cpid;
@@ -844,7 +853,7 @@ namespace alveRa
                 }
                 else if (e.Button==MouseButtons.Right)
                 {
-                    ContextMenu1.Show();
+                    ContextMenu1.Show(this, e.Location);
                 }
                 base.OnMouseUp(e);
             }

@@ -89,6 +89,22 @@ namespace alveRa.Tests
         }
 
         [Fact]
+        public void SetupLine_LaysOutAChartPaintedBeforeItOrNarrowerThanTwoTimeLabels()
+        {
+            alveRa late = new alveRa();
+            late.Size = new Size(600, 300);
+            Paint(late);
+            late.SetupLine("1.3000", "1.2900", "1.3100", "EUR_USD", alveRa.CurrencyPairs.EUR_USD, 4);
+            Assert.Equal(Frame(Paint(NewChart()), Color.White), Frame(Paint(late), Color.White));
+
+            alveRa narrow = NewChart();
+            narrow.Width = 150;
+            narrow.AddTick("1.3008", DateTime.Now);
+            Bitmap b = Paint(narrow);
+            Assert.True(Dot(b, At(Frame(b, Color.White), 1, 1.3008, 1.298, 1.302), Green));
+        }
+
+        [Fact]
         public void AddTick_ColoursTheWholeLineByTheLatestMove()
         {
             alveRa chart = NewChart();
