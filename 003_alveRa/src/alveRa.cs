@@ -37,10 +37,6 @@ namespace alveRa
         /// DrawGrid and the mouse handlers divide the width by it to get column widths.
         /// </summary>
         private byte _pointsOnScreen = 30;	//number of lines to draw on screen
-        /// <summary>
-        /// SetupGrid declares a local variable with this same name, so that method never touches
-        /// this field.
-        /// </summary>
         private byte _precision = 0;	//how many places to the right of decimal the price needs to be truncated to
         /// <summary>
         /// SetupLine makes _gridMax - _gridMin exactly ten of these steps, and AddTick moves both
@@ -118,7 +114,7 @@ namespace alveRa
         private byte _dateStep;		//how many lines before we snap a data stamp
         private byte _priceStep;		//how many lines before we snap a price stamp
 
-        #endregion dims
+        #endregion grid
 
         #region misc
 
@@ -261,11 +257,11 @@ namespace alveRa
 
                 // Number of price label rows that fit: the area height over the text height plus
                 // two pixels of gap.
-                byte _precision = (byte)(_gridArea.Height / (_textSize.Height + 2.0f));
+                byte _priceRows = (byte)(_gridArea.Height / (_textSize.Height + 2.0f));
 
                 // 10 / rows rounded up. With 4 rows the step is 3 and with 6 to 9 rows 2, so no
                 // more labels are drawn than fit; 10 or more rows give 1.
-                _priceStep = (byte)Math.Ceiling(10d / _precision);
+                _priceStep = (byte)Math.Ceiling(10d / _priceRows);
 
                 if (_priceStep <= 1)
                     _priceStep = 1;
@@ -382,23 +378,23 @@ namespace alveRa
                 #endregion date lines
 
                 #region price lines
-                float _line = (float)(_gridArea.Height / (_gridMax - _gridMin));
-                float _prStep = 0f;
+                float _pixelsPerPrice = (float)(_gridArea.Height / (_gridMax - _gridMin));
+                float _y = 0f;
                 double _ordinate = 0;
 
                 for (int i = 1; i < 10; i++)
                 {
-                    _prStep = _gridArea.Y + _gridArea.Height - _line * (i * (float)_gridStep);
+                    _y = _gridArea.Y + _gridArea.Height - _pixelsPerPrice * (i * (float)_gridStep);
                     // Label value, e.g. _gridMin 1.2980 and a step of 0.0004 give 1.2992 at i = 3.
                     _ordinate = i * _gridStep + _gridMin;
                     if (this._gridLines == eGridLines.Price || this._gridLines == eGridLines.Both)
-                        g.DrawLine(_penGridDark, _gridArea.X, _prStep, _gridArea.Right + 5, _prStep);
+                        g.DrawLine(_penGridDark, _gridArea.X, _y, _gridArea.Right + 5, _y);
                     // Only every _priceStep-th line is labelled, centred vertically on the line in
                     // the right margin.
                     if (i % this._priceStep == 0)
                     {
                         g.DrawString(formatCurrencyString(_ordinate.ToString()), this.Font, this._brushFont,
-                                     _gridArea.Right + 5, _prStep - _textSize.Height / 2);
+                                     _gridArea.Right + 5, _y - _textSize.Height / 2);
                     }
                 }
 
@@ -419,25 +415,25 @@ namespace alveRa
                     g.Clip = oldClip;
                     // Height above the bottom comes from the bid's offset above _gridMin; a bid
                     // outside the window lands outside the area and is clipped.
-                    _prStep = _gridArea.Y + _gridArea.Height - _line * ((float)_listBids[i].m_Bid - (float)_gridMin);
+                    _y = _gridArea.Y + _gridArea.Height - _pixelsPerPrice * ((float)_listBids[i].m_Bid - (float)_gridMin);
 
                     // Colour follows the latest tick's direction, so the whole line changes colour
                     // at once.
                     if (_directionUp)
-                        g.FillEllipse(_brushUp, _gridArea.Left + _dtStep * i - 2 + 10, _prStep - 2, 4, 4);
+                        g.FillEllipse(_brushUp, _gridArea.Left + _dtStep * i - 2 + 10, _y - 2, 4, 4);
                     else
-                        g.FillEllipse(_brushDown, _gridArea.Left + _dtStep * i - 2 + 10, _prStep - 2, 4, 4);
+                        g.FillEllipse(_brushDown, _gridArea.Left + _dtStep * i - 2 + 10, _y - 2, 4, 4);
 
                     // PointF.Empty marks the first point, which gets a dot but no segment.
                     if (_lastPoint != PointF.Empty)
                     {
                         if (_directionUp)
-                            g.DrawLine(_penUp, _lastPoint.X, _lastPoint.Y, _gridArea.Left + _dtStep * i + 10, _prStep);
+                            g.DrawLine(_penUp, _lastPoint.X, _lastPoint.Y, _gridArea.Left + _dtStep * i + 10, _y);
                         else
-                            g.DrawLine(_penDown, _lastPoint.X, _lastPoint.Y, _gridArea.Left + _dtStep * i + 10, _prStep);
+                            g.DrawLine(_penDown, _lastPoint.X, _lastPoint.Y, _gridArea.Left + _dtStep * i + 10, _y);
                     }
 
-                    _lastPoint = new PointF(_gridArea.Left + _dtStep * i + 10, _prStep);
+                    _lastPoint = new PointF(_gridArea.Left + _dtStep * i + 10, _y);
 
                     string _time = _listBids[i].m_Date.ToLongTimeString();	//dynamically create the time we will display along the bottom
 
@@ -565,7 +561,7 @@ namespace alveRa
         /// ResetFlag is 1 when Reset Chart raises the event with the current pair, and 0 when an
         /// instrument item raises it with its menu text.
         /// </summary>
-        public delegate void SwitchCurrencyPairHandler(string CurrenyPair, int ResetFlag);
+        public delegate void SwitchCurrencyPairHandler(string CurrencyPair, int ResetFlag);
 
         public event SwitchCurrencyPairHandler SwitchCurrencyPair = null;
 
