@@ -243,9 +243,7 @@ namespace alveRa
             {
                 // _firstBid is set by SetupLine, so the price margin matches the opening quote's
                 // text.
-                string _s = _firstBid;
-
-                _textSize = g.MeasureString(_s, this.Font);
+                _textSize = g.MeasureString(_firstBid, this.Font);
                 _gridArea = new RectangleF(5.0f,
                                             5.0f,
                                             this.Width - 15.0f - _textSize.Width,
@@ -363,7 +361,7 @@ namespace alveRa
                 // Column width shared by the vertical lines and the points, so point i sits on
                 // line i at Left + 10 + i × step; a width of 605 gives a step of 20 and x values
                 // 15, 35, 55 and so on.
-                float _dtStep = (_gridArea.Width - 5) / ((float)_pointsOnScreen);
+                float _dtStep = (_gridArea.Width - 5) / _pointsOnScreen;
 
                 for (int i = 0; i < _pointsOnScreen; i++)
                 {
@@ -781,7 +779,7 @@ namespace alveRa
                 {
                     if (_gridArea.Contains(e.Location))
                     {
-                        float _w = _gridArea.Width / (int)_pointsOnScreen;
+                        float _w = _gridArea.Width / _pointsOnScreen;
                         int _location = (int)Math.Floor(e.X / _w);
 
                         if (_location < _listBids.Count)
@@ -791,7 +789,7 @@ namespace alveRa
 
                             _tooltip.Show(_pair + System.Environment.NewLine + "Bid:   " +
                                           _rate + System.Environment.NewLine + "Time: " +
-                                          _time, (IWin32Window)this, e.X + 10, e.Y + 10);
+                                          _time, this, e.X + 10, e.Y + 10);
                         }
                     }
                 }
@@ -814,7 +812,7 @@ namespace alveRa
                 {
                     if (_gridArea.Contains(e.Location))
                     {
-                        float _w = _gridArea.Width / (int)_pointsOnScreen;
+                        float _w = _gridArea.Width / _pointsOnScreen;
                         int _location = (int)Math.Floor(e.X / _w);
 
                         if (_location < _listBids.Count)
@@ -824,7 +822,7 @@ namespace alveRa
 
                             _tooltip.Show(_pair + System.Environment.NewLine + "Bid:   " +
                                           _rate + System.Environment.NewLine + "Date: " +
-                                          _time, (IWin32Window)this, e.X + 10, e.Y + 10);
+                                          _time, this, e.X + 10, e.Y + 10);
                         }
                     }
                 }
@@ -845,7 +843,7 @@ namespace alveRa
             {
                 if (e.Button == MouseButtons.Left)
                 {
-                    _tooltip.Hide((IWin32Window)this);
+                    _tooltip.Hide(this);
                 }
                 else if (e.Button==MouseButtons.Right)
                 {
