@@ -32,10 +32,10 @@ Class GtsHttp
             str_proxy_password = GetSetting("norsavik", "Main", "ProxyPassword", "")
             ' Check to see if the Proxy Server has been supplied by the user
             If Trim(str_proxy_server) <> Nothing Then
-                Dim mine As New WebProxy
-                mine.Address = New Uri("http://" & str_proxy_server & ":" & str_proxy_port.ToString)
-                mine.Credentials = New NetworkCredential(str_proxy_user_id, str_proxy_password)
-                request.Proxy = mine
+                Dim proxy As New WebProxy
+                proxy.Address = New Uri("http://" & str_proxy_server & ":" & str_proxy_port.ToString)
+                proxy.Credentials = New NetworkCredential(str_proxy_user_id, str_proxy_password)
+                request.Proxy = proxy
             End If
 
             response = request.GetResponse
@@ -73,10 +73,10 @@ Class GtsHttp
             str_proxy_password = GetSetting("norsavik", "Main", "ProxyPassword", "")
             ' Check to see if the Proxy Server has been supplied by the user
             If Trim(str_proxy_server) <> Nothing Then
-                Dim mine As New WebProxy
-                mine.Address = New Uri("http://" & str_proxy_server & ":" & str_proxy_port.ToString)
-                mine.Credentials = New NetworkCredential(str_proxy_user_id, str_proxy_password)
-                request.Proxy = mine
+                Dim proxy As New WebProxy
+                proxy.Address = New Uri("http://" & str_proxy_server & ":" & str_proxy_port.ToString)
+                proxy.Credentials = New NetworkCredential(str_proxy_user_id, str_proxy_password)
+                request.Proxy = proxy
             End If
 
             response = request.GetResponse

@@ -42,7 +42,7 @@ Module modmain
 #End Region
 
     Public Sub Main()
-        Dim bContinueOnError As Boolean
+        Dim bHasZipFile As Boolean
         Dim sSetupPath As String = ""
         On Error GoTo CheckBack:
 
@@ -68,14 +68,14 @@ Module modmain
         For indx As Integer = 0 To UBound(msgreplies) - 1
             ' Split the messages into seperate words - use the relevant message line
             msgline = Split(msgreplies(indx), "~")
-            bContinueOnError = False
+            bHasZipFile = False
             Dim strNetFile As String = Nothing
             Dim strZipFile As String = Nothing
             If msgline(1) <> Nothing Then
-                bContinueOnError = True
+                bHasZipFile = True
             End If
             strNetFile = PathInFolder(My.Application.Info.DirectoryPath, msgline(0))
-            If bContinueOnError = True Then
+            If bHasZipFile = True Then
                 strZipFile = PathInFolder(My.Application.Info.DirectoryPath, msgline(1))
             End If
             Dim lFile As Integer
@@ -110,12 +110,12 @@ Module modmain
                 Dim bytes() As Byte = frmSplash.g_http.ExecuteBinaryGet(msgline(4), True)
                 If Val(msgline(5)) <= (UBound(bytes) + 1) Then
                     On Error Resume Next
-                    If bContinueOnError = True Then Kill(strZipFile)
+                    If bHasZipFile = True Then Kill(strZipFile)
                     ' Overwrite the original file with the downloaded
                     Kill(strNetFile)
                     Sleep(500)
                     On Error GoTo CheckBack:
-                    If bContinueOnError = True Then
+                    If bHasZipFile = True Then
                         FileOpen(lFile, strZipFile, OpenMode.Binary, OpenAccess.Write)
                         FilePut(lFile, bytes)
                         FileClose(lFile)
