@@ -12,7 +12,6 @@ Class GtsHttp
     End Sub
 
     Public Function ExecuteGet(ByVal URI As String) As String
-        Dim rtn_str As String
         Dim request As HttpWebRequest = Nothing
         Dim response As HttpWebResponse = Nothing
         Dim sr As StreamReader = Nothing
@@ -33,16 +32,14 @@ Class GtsHttp
             ' Check to see if the Proxy Server has been supplied by the user
             If Trim(str_proxy_server) <> Nothing Then
                 Dim proxy As New WebProxy
-                proxy.Address = New Uri("http://" & str_proxy_server & ":" & str_proxy_port.ToString)
+                proxy.Address = New Uri("http://" & str_proxy_server & ":" & str_proxy_port)
                 proxy.Credentials = New NetworkCredential(str_proxy_user_id, str_proxy_password)
                 request.Proxy = proxy
             End If
 
             response = request.GetResponse
             sr = New StreamReader(response.GetResponseStream, System.Text.Encoding.UTF8)
-            rtn_str = sr.ReadToEnd()
-
-            Return rtn_str
+            Return sr.ReadToEnd()
         Catch Ex As Exception
             If Not request Is Nothing Then request.Abort()
             Throw Ex
@@ -74,7 +71,7 @@ Class GtsHttp
             ' Check to see if the Proxy Server has been supplied by the user
             If Trim(str_proxy_server) <> Nothing Then
                 Dim proxy As New WebProxy
-                proxy.Address = New Uri("http://" & str_proxy_server & ":" & str_proxy_port.ToString)
+                proxy.Address = New Uri("http://" & str_proxy_server & ":" & str_proxy_port)
                 proxy.Credentials = New NetworkCredential(str_proxy_user_id, str_proxy_password)
                 request.Proxy = proxy
             End If

@@ -78,7 +78,7 @@ Partial Friend Class frmSplash
 		
 		' Every brand gets this text first, followed by Chr(174). The switch below may hide the
 		' label, but it never changes this text.
-		_lblCopyright_0.text = "Copyright 2002-2010 RallaVo, L.L.C. " & Chr(174)
+		_lblCopyright_0.Text = "Copyright 2002-2010 RallaVo, L.L.C. " & Chr(174)
 		Select Case PARENT_COMPANY_ID
 			Case ParentCompanyId.RallaVo, _
 					ParentCompanyId.PartnerDemo
@@ -89,7 +89,7 @@ Partial Friend Class frmSplash
 				
 				' With the label hidden, the top strip of Box stays empty and only the disclaimer
 				' names a firm.
-				_lblCopyright_0.visible = False
+				_lblCopyright_0.Visible = False
 				
 			Case ParentCompanyId.IXDEBEX
 				
@@ -156,7 +156,6 @@ Partial Friend Class frmSplash
 		Dim imageStream As IO.MemoryStream
 		Dim WC As System.Net.WebClient
 		Dim strImageFile As String = Trim(ImageURL)
-		Dim x As Boolean
 		
 		Try
 			If strImageFile.ToLower.StartsWith("http://") = False And strImageFile.ToLower.StartsWith("https://") = False Then
@@ -170,12 +169,10 @@ Partial Friend Class frmSplash
 			imageStream = New IO.MemoryStream(WC.DownloadData(strImageFile))
 			pb.Image = System.Drawing.Bitmap.FromStream(imageStream)
 			
-			x = True
+			Return True
 		Catch ex As Exception
-			x = False
+			Return False
 		End Try
-		
-		Return x
 		
 	End Function
 	

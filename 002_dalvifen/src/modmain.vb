@@ -106,7 +106,7 @@ Module modmain
                 System.Windows.Forms.Application.DoEvents()
                 frmSplash.lblUserDisplay.Text = "Installing application updates..."
                 System.Windows.Forms.Application.DoEvents()
-                frmSplash.ProgressBar1.Maximum = CInt((CInt(msgline(5)) * 1.1))
+                frmSplash.ProgressBar1.Maximum = CInt(CInt(msgline(5)) * 1.1)
                 Dim bytes() As Byte = frmSplash.g_http.ExecuteBinaryGet(msgline(4), True)
                 If Val(msgline(5)) <= (UBound(bytes) + 1) Then
                     On Error Resume Next
